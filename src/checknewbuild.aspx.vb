@@ -84,6 +84,8 @@ Partial Class upgrades_checknewbuild
             Dim xmlDocument As System.Xml.XmlDocument
             xmlDocument = New Xml.XmlDocument
             xmlDocument.Load(xmlReader)
+            ' Closing the reader closes the response stream, which hands the connection back for reuse.
+            xmlReader.Close()
 
             Dim xmlElement As Xml.XmlElement
 

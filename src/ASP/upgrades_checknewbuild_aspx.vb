@@ -13,6 +13,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class upgrades_checknewbuild_aspx
         Inherits Global.upgrades_checknewbuild
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' Shared across all instances. The first instance to run sets it, and the dependency list
