@@ -16,18 +16,21 @@ Public Class Global_asax
         Dim conn As New OleDbConnection("Provider=SQLNCLI11;" & System.Configuration.ConfigurationManager.ConnectionStrings("PasswordstateConnectionString").ConnectionString)
         Dim command As New OleDbCommand("SELECT * FROM [SystemSettings]", conn)
 
-        conn.Open()
-        Dim reader As OleDbDataReader = command.ExecuteReader()
-        If reader.Read() Then
-            For i As Integer = 0 To reader.FieldCount - 1
-                Session(reader.GetName(i)) = reader(i)
-            Next
-        End If
-        reader.Close()
-        conn.Close()
+        Try
+            conn.Open()
+            Dim reader As OleDbDataReader = command.ExecuteReader()
+            If reader.Read() Then
+                For i As Integer = 0 To reader.FieldCount - 1
+                    Session(reader.GetName(i)) = reader(i)
+                Next
+            End If
+            reader.Close()
+        Finally
+            conn.Close()
 
-        command.Dispose()
-        conn.Dispose()
+            command.Dispose()
+            conn.Dispose()
+        End Try
     End Sub
 
 End Class

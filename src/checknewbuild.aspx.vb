@@ -118,12 +118,15 @@ Partial Class upgrades_checknewbuild
                 command.Parameters.AddWithValue("NewBuildNo", availableBuildNo)
                 command.Parameters.AddWithValue("LastUpdateCheck", Common.GetCurrentDateTime())
 
-                conn.Open()
-                rowsAffected = command.ExecuteNonQuery()
-                conn.Close()
+                Try
+                    conn.Open()
+                    rowsAffected = command.ExecuteNonQuery()
+                Finally
+                    conn.Close()
 
-                command.Dispose()
-                conn.Dispose()
+                    command.Dispose()
+                    conn.Dispose()
+                End Try
 
                 Session("NewVersionNo") = availableVersionNo
                 Session("NewBuildNo") = availableBuildNo
