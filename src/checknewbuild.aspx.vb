@@ -54,16 +54,16 @@ Partial Class upgrades_checknewbuild
         Dim availableVersionNo As String = ""
 
         Dim proxyServerAddress As String = Session("ProxyServer").ToString()
-        Dim _WebProxy As Object = Nothing
+        Dim proxy As Net.WebProxy = Nothing
 
         Try
             If proxyServerAddress <> "" Then
                 ' True bypasses the proxy for local addresses.
-                _WebProxy = New Net.WebProxy(proxyServerAddress, True)
-                _WebProxy.UseDefaultCredentials = "True"
+                proxy = New Net.WebProxy(proxyServerAddress, True)
+                proxy.UseDefaultCredentials = True
 
                 If Session("ProxyUserName").ToString() <> "" Then
-                    _WebProxy.Credentials = New System.Net.NetworkCredential(Session("ProxyUserName").ToString(), Session("ProxyPassword").ToString())
+                    proxy.Credentials = New System.Net.NetworkCredential(Session("ProxyUserName").ToString(), Session("ProxyPassword").ToString())
                 End If
             End If
 
@@ -73,7 +73,7 @@ Partial Class upgrades_checknewbuild
             ' error page.
             request.Timeout = 10000
 
-            If proxyServerAddress <> "" Then request.Proxy = _WebProxy
+            If proxyServerAddress <> "" Then request.Proxy = proxy
 
             Dim xmlReader As Xml.XmlTextReader
             xmlReader = New Xml.XmlTextReader(request.GetResponse().GetResponseStream())
