@@ -508,12 +508,9 @@ Namespace ASP
             Dim newBuildFound As HtmlGenericControl
             Dim trailer As LiteralControl
             Dim parser As IParserAccessor
-            ' A new Unit is created for the height rather than reusing the one for the width. Both
-            ' are 100 percent of the containing element.
-            Dim size As New Unit(100.0R, UnitType.Percentage)
-            ctrl.Width = size
-            size = New Unit(100.0R, UnitType.Percentage)
-            ctrl.Height = size
+            ' Width and height are both 100 percent of the containing element.
+            ctrl.Width = New Unit(100.0R, UnitType.Percentage)
+            ctrl.Height = New Unit(100.0R, UnitType.Percentage)
             ctrl.CssClass = "mainPanel"
             ' The add order below is the render order: title, build numbers, no-upgrade message,
             ' then new-build message.
